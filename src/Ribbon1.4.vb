@@ -168,6 +168,9 @@ Partial Public Class Ribbon1
         tblSwitchType1 = AutoRngSwitchType.SwitchRows
         tblSwitchType2 = AutoRngSwitchType.SwitchColumns
         tblSwitchType3 = AutoRngSwitchType.SwitchCell
+        sbTblSwitch1.Tag = tblSwitchType1
+        rbTblSwitch2.Tag = tblSwitchType2
+        rbTblSwitch3.Tag = tblSwitchType3
     End Sub
 
     Private Sub InitCtrls()

@@ -255,6 +255,14 @@ Partial Public Class Ribbon1
         mf.AddinSelectChapSec()
     End Sub
 
+    Private Sub rbCopyChapSecDownward_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbCopyChapSecDownward.Click
+        mf.AddinCopyChapSecDownward()
+    End Sub
+
+    Private Sub rbCopyChapSecUpward_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbCopyChapSecUpward.Click
+        mf.AddinCopyChapSecUpward()
+    End Sub
+
     Private Sub rbChapNumStyleChinese_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbChapNumStyleChinese.Click
         mf.AddinChapNumStyleChinese()
     End Sub
@@ -410,14 +418,14 @@ Partial Public Class Ribbon1
         mf.AddinPasteData()
     End Sub
 
-    Private Sub rbSelectAllTabs_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbSelectAllTabs_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbSelectAllTabs.Click
         mf.AddinSelectAllTabs()
     End Sub
 
     ''' <summary>
     ''' Before the menu opens, mf.AddinPreCheck4mnuMultiFigLayout runs first.
     ''' </summary>
-    Private Sub mnuMultiFigLayout_ItemsLoading(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub mnuMultiFigLayout_ItemsLoading(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles mnuMultiFigLayout.ItemsLoading
         mf.AddinPreCheck4mnuMultiFigLayout()
         ' A throwaway button is added and removed at once, so the Items collection is touched. The
         ' menu ends with the same items it had, and the button is disposed after removal.
@@ -427,43 +435,43 @@ Partial Public Class Ribbon1
         button.Dispose()
     End Sub
 
-    Private Sub rbShareFigCap_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbShareFigCap_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbShareFigCap.Click
         mf.AddinMFLShareFigCap()
     End Sub
 
-    Private Sub rbSeparateFigCap_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbSeparateFigCap_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbSeparateFigCap.Click
         mf.AddinMFLSeparateFigCap()
     End Sub
 
-    Private Sub rbSameHeight_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbSameHeight_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbSameHeight.Click
         mf.AddinMakeSameDimension4(ThesesAssistDrawer.TAD.MakeSameDimension.HEIGHT)
     End Sub
 
-    Private Sub rbSameWidth_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbSameWidth_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbSameWidth.Click
         mf.AddinMakeSameDimension4(ThesesAssistDrawer.TAD.MakeSameDimension.WIDTH)
     End Sub
 
-    Private Sub rbSameSize_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbSameSize_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbSameSize.Click
         mf.AddinMakeSameDimension4(ThesesAssistDrawer.TAD.MakeSameDimension.SIZE)
     End Sub
 
-    Private Sub rbSameScale_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbSameScale_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbSameScale.Click
         mf.AddinMakeSameDimension4(ThesesAssistDrawer.TAD.MakeSameDimension.SCALE)
     End Sub
 
-    Private Sub sbReturnRefCRLoc_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub sbReturnRefCRLoc_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles sbReturnRefCRLoc.Click
         mf.AddinReturnRefCRLoc()
     End Sub
 
-    Private Sub rbSelectAllRefs_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbSelectAllRefs_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbSelectAllRefs.Click
         mf.AddinSelectAllRefs()
     End Sub
 
-    Private Sub rbDelRef_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbDelRef_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbDelRef.Click
         mf.AddinDelRef()
     End Sub
 
-    Private Sub rbSortRefs_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbSortRefs_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbSortRefs.Click
         mf.AddinSortRefs()
     End Sub
 
@@ -471,16 +479,16 @@ Partial Public Class Ribbon1
     ''' Same shape as mnuMultiFigLayout_ItemsLoading. The pre-check runs first, then the menu is
     ''' passed on by its sender to TriggerItemsLoadingEvent4Mnu, not handled inline.
     ''' </summary>
-    Private Sub mnuConsec_ItemsLoading(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub mnuConsec_ItemsLoading(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles mnuConsec.ItemsLoading
         mf.AddinPreCheck4mnuConsec()
         TriggerItemsLoadingEvent4Mnu(sender)
     End Sub
 
-    Private Sub rbConsecBookmark_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbConsecBookmark_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbConsecBookmark.Click
         mf.AddinConsecBookmark()
     End Sub
 
-    Private Sub rbConsecUpdate_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbConsecUpdate_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbConsecUpdate.Click
         mf.AddinConsecUpdate()
     End Sub
 
@@ -489,57 +497,57 @@ Partial Public Class Ribbon1
     ''' format call, True for this group and False for the "2" group, so the call never relies on an
     ''' earlier click.
     ''' </summary>
-    Private Sub rbMonograph_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbMonograph_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbMonograph.Click
         mf.RefFormatSimplified = True
         mf.AddinRfMonograph()
     End Sub
 
-    Private Sub rbPaperCollection_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbPaperCollection_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbPaperCollection.Click
         mf.RefFormatSimplified = True
         mf.AddinRfPaperCollection()
     End Sub
 
-    Private Sub rbReport_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbReport_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbReport.Click
         mf.RefFormatSimplified = True
         mf.AddinRfReport()
     End Sub
 
-    Private Sub rbDissertation_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbDissertation_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbDissertation.Click
         mf.RefFormatSimplified = True
         mf.AddinRfDissertation()
     End Sub
 
-    Private Sub rbPatent_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbPatent_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbPatent.Click
         mf.RefFormatSimplified = True
         mf.AddinRfPatent()
     End Sub
 
-    Private Sub rbStandard_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbStandard_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbStandard.Click
         mf.RefFormatSimplified = True
         mf.AddinRfStandard()
     End Sub
 
-    Private Sub rbMonographSub_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbMonographSub_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbMonographSub.Click
         mf.RefFormatSimplified = True
         mf.AddinRfMonographSub()
     End Sub
 
-    Private Sub rbJournalSub_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbJournalSub_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbJournalSub.Click
         mf.RefFormatSimplified = True
         mf.AddinRfJournalSub()
     End Sub
 
-    Private Sub rbNewspaperSub_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbNewspaperSub_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbNewspaperSub.Click
         mf.RefFormatSimplified = True
         mf.AddinRfNewspaperSub()
     End Sub
 
-    Private Sub rbElectronicResource_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbElectronicResource_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbElectronicResource.Click
         mf.RefFormatSimplified = True
         mf.AddinRfElectronicResource()
     End Sub
 
-    Private Sub rbOtherRef_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbOtherRef_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbOtherRef.Click
         mf.RefFormatSimplified = True
         mf.AddinRfOtherRef()
     End Sub
@@ -547,57 +555,57 @@ Partial Public Class Ribbon1
     ''' <summary>
     ''' Same format calls as the group above, but with RefFormatSimplified False.
     ''' </summary>
-    Private Sub rbMonograph2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbMonograph2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbMonograph2.Click
         mf.RefFormatSimplified = False
         mf.AddinRfMonograph()
     End Sub
 
-    Private Sub rbPaperCollection2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbPaperCollection2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbPaperCollection2.Click
         mf.RefFormatSimplified = False
         mf.AddinRfPaperCollection()
     End Sub
 
-    Private Sub rbReport2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbReport2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbReport2.Click
         mf.RefFormatSimplified = False
         mf.AddinRfReport()
     End Sub
 
-    Private Sub rbDissertation2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbDissertation2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbDissertation2.Click
         mf.RefFormatSimplified = False
         mf.AddinRfDissertation()
     End Sub
 
-    Private Sub rbPatent2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbPatent2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbPatent2.Click
         mf.RefFormatSimplified = False
         mf.AddinRfPatent()
     End Sub
 
-    Private Sub rbStandard2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbStandard2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbStandard2.Click
         mf.RefFormatSimplified = False
         mf.AddinRfStandard()
     End Sub
 
-    Private Sub rbMonographSub2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbMonographSub2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbMonographSub2.Click
         mf.RefFormatSimplified = False
         mf.AddinRfMonographSub()
     End Sub
 
-    Private Sub rbJournalSub2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbJournalSub2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbJournalSub2.Click
         mf.RefFormatSimplified = False
         mf.AddinRfJournalSub()
     End Sub
 
-    Private Sub rbNewspaperSub2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbNewspaperSub2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbNewspaperSub2.Click
         mf.RefFormatSimplified = False
         mf.AddinRfNewspaperSub()
     End Sub
 
-    Private Sub rbElectronicResource2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbElectronicResource2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbElectronicResource2.Click
         mf.RefFormatSimplified = False
         mf.AddinRfElectronicResource()
     End Sub
 
-    Private Sub rbOtherRef2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbOtherRef2_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbOtherRef2.Click
         mf.RefFormatSimplified = False
         mf.AddinRfOtherRef()
     End Sub
@@ -606,107 +614,107 @@ Partial Public Class Ribbon1
     ''' The TL handlers do not touch RefFormatSimplified, so it keeps whatever the last
     ''' reference-format button set.
     ''' </summary>
-    Private Sub rbMonographTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbMonographTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbMonographTL.Click
         mf.AddinTLMonograph()
     End Sub
 
-    Private Sub rbPaperCollTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbPaperCollTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbPaperCollTL.Click
         mf.AddinTLPaperColl()
     End Sub
 
-    Private Sub rbReportTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbReportTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbReportTL.Click
         mf.AddinTLReport()
     End Sub
 
-    Private Sub rbDissertationTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbDissertationTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbDissertationTL.Click
         mf.AddinTLDissertation()
     End Sub
 
-    Private Sub rbPatentTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbPatentTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbPatentTL.Click
         mf.AddinTLPatent()
     End Sub
 
-    Private Sub rbStandardTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbStandardTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbStandardTL.Click
         mf.AddinTLStandard()
     End Sub
 
-    Private Sub rbJournalTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbJournalTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbJournalTL.Click
         mf.AddinTLJournalTL()
     End Sub
 
-    Private Sub rbNewspaperTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbNewspaperTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbNewspaperTL.Click
         mf.AddinTLNewspaper()
     End Sub
 
-    Private Sub rbArchivesTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbArchivesTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbArchivesTL.Click
         mf.AddinTLArchives()
     End Sub
 
-    Private Sub rbAssemblyTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbAssemblyTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbAssemblyTL.Click
         mf.AddinTLAssembly()
     End Sub
 
-    Private Sub rbDatabaseTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbDatabaseTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbDatabaseTL.Click
         mf.AddinTLDatabase()
     End Sub
 
-    Private Sub rbProgramTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbProgramTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbProgramTL.Click
         mf.AddinTLProgram()
     End Sub
 
-    Private Sub rbElectronicBulletinTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbElectronicBulletinTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbElectronicBulletinTL.Click
         mf.AddinTLElectronicBulletin()
     End Sub
 
-    Private Sub rbMapTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbMapTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbMapTL.Click
         mf.AddinTLMap()
     End Sub
 
-    Private Sub rbDataSetTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbDataSetTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbDataSetTL.Click
         mf.AddinTLDataSet()
     End Sub
 
-    Private Sub rbOtherRefTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbOtherRefTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbOtherRefTL.Click
         mf.AddinTLOtherRef()
     End Sub
 
-    Private Sub rbMagneticTapeTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbMagneticTapeTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbMagneticTapeTL.Click
         mf.AddinTLMagneticTape()
     End Sub
 
-    Private Sub rbDiskTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbDiskTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbDiskTL.Click
         mf.AddinTLDisk()
     End Sub
 
-    Private Sub rbCdRomTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbCdRomTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbCdRomTL.Click
         mf.AddinTLCdRom()
     End Sub
 
-    Private Sub rbOnlineTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbOnlineTL_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbOnlineTL.Click
         mf.AddinTLOnline()
     End Sub
 
-    Private Sub rbFieldsUpdate_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbFieldsUpdate_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbFieldsUpdate.Click
         mf.AddinFieldsUpdate()
     End Sub
 
-    Private Sub rbFieldsLock_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbFieldsLock_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbFieldsLock.Click
         mf.AddinFieldsLock()
     End Sub
 
-    Private Sub rbFieldsUnlock_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbFieldsUnlock_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbFieldsUnlock.Click
         mf.AddinFieldsUnlock()
     End Sub
 
-    Private Sub rbFieldsShowCode_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbFieldsShowCode_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbFieldsShowCode.Click
         mf.AddinToggleShowFieldCode()
     End Sub
 
-    Private Sub rbHeaderHeading1_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbHeaderHeading1_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbHeaderHeading1.Click
         mf.AddinHeaderHeading1()
     End Sub
 
-    Private Sub rbAppendixHead1_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub rbAppendixHead1_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbAppendixHead1.Click
         mf.AddinHeaderAppendixHead1()
     End Sub
 End Class

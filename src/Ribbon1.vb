@@ -16,6 +16,8 @@ Partial Public Class Ribbon1
 
     Private bHeadingLvlNBatSelNum As Boolean
 
+    Private mf As ThesesAssistDrawer.MainForm
+
 
     '自动编号样式
     Private tblSwitchType1 As ThesesAssistDrawer.TAD.AutoRngSwitchType

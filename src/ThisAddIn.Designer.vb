@@ -17,8 +17,7 @@ Partial Public NotInheritable Class ThisAddIn
 
     Friend WithEvents VstoSmartTags As Microsoft.Office.Tools.SmartTagCollection
 
-    <System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-     System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Tools.Office.ProgrammingModel.dll", "10.0.0.0")> _
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Tools.Office.ProgrammingModel.dll", "10.0.0.0")> _
     Friend WithEvents Application As Microsoft.Office.Interop.Word.Application
 
     <System.Diagnostics.DebuggerNonUserCodeAttribute(), _

@@ -1,4 +1,6 @@
 Public Class ThisAddIn
+    Friend mf As ThesesAssistDrawer.MainForm
+
     ''' <summary>
     ''' Builds the shared mf from the ribbon's controls. A failure here leaves the add-in loaded but
     ''' without mf.
