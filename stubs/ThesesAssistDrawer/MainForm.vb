@@ -151,6 +151,37 @@ Partial Public Class MainForm
         Next
     End Sub
 
+    ''' <summary>The pictures in the selection's ranges, else those in their paragraphs.</summary>
+    Friend Function SelectedPictures() As List(Of Word.InlineShape)
+        Dim l = Sel.Ranges.SelectMany(Function(r) r.InlineShapes).ToList()
+        If l.Count > 0 Then Return l
+        Return Sel.Ranges.SelectMany(Function(r) Doc.Range(r.Paragraphs(1).Range.Start, r.Paragraphs(r.Paragraphs.Count).Range.End).InlineShapes).ToList()
+    End Function
+
+    ''' <summary>
+    ''' A caption paragraph below or above para: style Caption, centred, the label, a space and a SEQ
+    ''' field of that label (e.g. "Figure 3"); every field is then updated, so later numbers follow.
+    ''' </summary>
+    Friend Function InsertCaption(ByVal para As Word.Paragraph, ByVal label As String, ByVal below As Boolean) As Word.Paragraph
+        Dim r = para.Range
+        Dim s As Integer
+        If below Then
+            r.InsertParagraphAfter()
+            s = r.End - 1
+        Else
+            s = r.Start
+            r.InsertParagraphBefore()
+        End If
+        Dim cap = Doc.Range(s, s)
+        cap.InsertAfter(label & " ")
+        Doc.Fields.Add(Doc.Range(cap.End, cap.End), , "SEQ " & label.Replace(" ", "_") & " \* ARABIC")
+        Dim p = Doc.Range(s, s).Paragraphs(1)
+        p.Style = "Caption"
+        p.Alignment = Word.WdParagraphAlignment.wdAlignParagraphCenter
+        Doc.Fields.Update()
+        Return p
+    End Function
+
     ''' <summary>Every selection change, for the parts that follow it.</summary>
     Private Sub app_WindowSelectionChange(ByVal s As Word.Selection) Handles app.WindowSelectionChange
         RecInsOnSelectionChange(s)
