@@ -207,9 +207,9 @@ Namespace WordHost
             Render()
         End Sub
 
-        ''' <summary>The story as showing: a paragraph per line; pictures, note marks and table cells as signs.</summary>
+        ''' <summary>The story as shown, without its last mark (no caret passes it): a paragraph a line; pictures, note marks, cells as signs.</summary>
         Private Shared Function Display(ByVal doc As Document) As String
-            Dim c = doc.Content.Text.Replace(ChrW(1), "▣"c).Replace(ChrW(2), "¹"c).Replace(vbCr, vbLf).ToCharArray()
+            Dim c = doc.Range(0, doc.Content.End - 1).Text.Replace(ChrW(1), "▣"c).Replace(ChrW(2), "¹"c).Replace(vbCr, vbLf).ToCharArray()
             For Each t In doc.Tables
                 For Each cl In t.AllCells().Where(Function(x) x.ColumnIndex < t.Cols)
                     c(cl.Range.E) = "¦"c
