@@ -141,6 +141,8 @@ Namespace Microsoft.Office.Interop.Word
             For Each o In dead
                 Items.Remove(o)
             Next
+            ' Text without a paragraph mark put at a table's start goes into its first cell, as in Word.
+            If a = b AndAlso Not text.Contains(vbCr) Then Items.OfType(Of Table)().Where(Function(o) o.Rng.S = a + text.Length).ToList().ForEach(Sub(o) o.Rng.S = a)
         End Sub
 
         ''' <summary>The objects of type T in a..b (for a collapsed place: the one holding it), in order.</summary>
