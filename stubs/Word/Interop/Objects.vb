@@ -112,7 +112,7 @@ Namespace Microsoft.Office.Interop.Word
         Friend ReadOnly RowBord As New List(Of Integer())
 
         Friend Overrides Function CopyTo(ByVal st As Story, ByVal s As Integer, ByVal e As Integer) As Anchored
-            Dim c = New Table With {.Cols = Cols, .Rng = New Range(st, s, e) With {.Sticky = True}}
+            Dim c = New Table With {.Cols = Cols, .Rng = New Range(st, s, e)}
             Bord.CopyTo(c.Bord, 0)
             c.RowBord.AddRange(RowBord.Select(Function(b) CType(b.Clone(), Integer())))
             Return c
@@ -188,7 +188,7 @@ Namespace Microsoft.Office.Interop.Word
             fmt.ApplyStyle(doc.Styles("Normal").Fmt)
             Dim n = NumRows * NumColumns
             st.Replace(p, p, New String(vbCr(0), n), Enumerable.Repeat(fmt, n).ToList())
-            Dim t = New Table With {.Cols = NumColumns, .Rng = New Range(st, p, p + n) With {.Sticky = True}}
+            Dim t = New Table With {.Cols = NumColumns, .Rng = New Range(st, p, p + n)}
             st.Items.Add(t)
             Return t
         End Function
