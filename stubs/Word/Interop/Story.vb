@@ -220,7 +220,7 @@ Namespace Microsoft.Office.Interop.Word
             End Get
             Set(ByVal value As String)
                 Dim a = S
-                Story.Replace(S, E, If(value, ""))
+                Story.Replace(S, E, If(value, ""), keep:=Story.Items.FirstOrDefault(Function(o) o.Rng Is Me))
                 S = a : E = a + If(value, "").Length
             End Set
         End Property
