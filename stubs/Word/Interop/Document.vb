@@ -7,9 +7,7 @@ Namespace Microsoft.Office.Interop.Word
     Public Class Application
         Public ReadOnly Property Documents As New Documents(Me)
         Friend Active As Document
-        Public Property ScreenUpdating As Boolean = True
         Public Event WindowSelectionChange(ByVal Sel As Selection)
-        Public Event DocumentChange()
 
         Public ReadOnly Property ActiveDocument As Document
             Get
@@ -32,10 +30,6 @@ Namespace Microsoft.Office.Interop.Word
 
         Friend Sub OnSelectionChange(ByVal sel As Selection)
             RaiseEvent WindowSelectionChange(sel)
-        End Sub
-
-        Friend Sub OnDocumentChange()
-            RaiseEvent DocumentChange()
         End Sub
     End Class
 
@@ -77,10 +71,7 @@ Namespace Microsoft.Office.Interop.Word
 
         Friend Sub Remove(ByVal d As Document)
             List.Remove(d)
-            If app.Active Is d Then
-                app.Active = List.LastOrDefault()
-                app.OnDocumentChange()
-            End If
+            If app.Active Is d Then app.Active = List.LastOrDefault()
         End Sub
     End Class
 
@@ -202,24 +193,13 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        Public ReadOnly Property ListTemplates As WordCollection(Of ListTemplate)
-            Get
-                Return New WordCollection(Of ListTemplate)({HeadingList})
-            End Get
-        End Property
-
         Public Sub Activate()
             App.Active = Me
-            App.OnDocumentChange()
         End Sub
 
         Public Sub SaveAs2(ByVal FileName As Object)
             Me.FileName = Path.GetFullPath(CStr(FileName))
             Save()
-        End Sub
-
-        Public Sub SaveAs(ByVal FileName As Object)
-            SaveAs2(FileName)
         End Sub
 
         Public Sub Save()
@@ -280,14 +260,6 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        Public ReadOnly Property Type As WdSelectionType
-            Get
-                If S = E Then Return WdSelectionType.wdSelectionIP
-                If E = S + 1 AndAlso InlineShapes.Count = 1 Then Return WdSelectionType.wdSelectionInlineShape
-                Return WdSelectionType.wdSelectionNormal
-            End Get
-        End Property
-
         Friend Sub SetTo(ByVal st As Story, ByVal a As Integer, ByVal b As Integer, Optional ByVal more As IEnumerable(Of Range) = Nothing)
             Dim same = st Is Story AndAlso a = S AndAlso b = E AndAlso extra.Count = 0 AndAlso more Is Nothing
             If st IsNot Story Then
@@ -320,10 +292,6 @@ Namespace Microsoft.Office.Interop.Word
             Me.Text = Text
             S = E
             extra.Clear()
-        End Sub
-
-        Public Sub TypeParagraph()
-            TypeText(vbCr)
         End Sub
 
         Public Overrides Sub Paste()

@@ -75,16 +75,6 @@ Namespace Microsoft.Office.Interop.Word
         wdListNumberStyleArabic = 0
         wdListNumberStyleSimpChinNum3 = 39
     End Enum
-    Public Enum WdSelectionType
-        wdSelectionIP = 1
-        wdSelectionNormal = 2
-        wdSelectionInlineShape = 7
-    End Enum
-    Public Enum WdReplace
-        wdReplaceNone = 0
-        wdReplaceOne = 1
-        wdReplaceAll = 2
-    End Enum
     Public Enum WdFindWrap
         wdFindStop = 0
         wdFindContinue = 1

@@ -64,11 +64,7 @@ Namespace Microsoft.Office.Interop.Word
         Public Sub Update()
             If Locked Then Return
             Dim v = Compute()
-            If v IsNot Nothing AndAlso v <> Rng.Text Then
-                Dim a = Rng.S
-                Rng.Story.Replace(Rng.S, Rng.E, v, keep:=Me)
-                Rng.S = a : Rng.E = a + v.Length
-            End If
+            If v IsNot Nothing AndAlso v <> Rng.Text Then Rng.Text = v
         End Sub
 
         Private Function Compute() As String
@@ -143,11 +139,6 @@ Namespace Microsoft.Office.Interop.Word
             Rng.Select()
         End Sub
 
-        ''' <summary>Replaces the field by its result text.</summary>
-        Public Sub Unlink()
-            Rng.Story.Items.Remove(Me)
-        End Sub
-
         Public Sub Delete()
             Rng.Story.Items.Remove(Me)
             Rng.Delete()
@@ -172,8 +163,7 @@ Namespace Microsoft.Office.Interop.Word
             Range.Story.Replace(Range.S, Range.E, "")
             Dim f = New Field(New Range(Range.Story, a, a), code)
             Range.Story.Items.Add(f)
-            f.Rng.Story.Replace(a, a, " ", keep:=f)
-            f.Rng.S = a : f.Rng.E = a + 1
+            f.Rng.Text = " "
             f.Update()
             Range.SetRange(f.Rng.S, f.Rng.E)
             Return f
@@ -199,12 +189,6 @@ Namespace Microsoft.Office.Interop.Word
                 Next
             End Set
         End Property
-
-        Public Sub Unlink()
-            For Each f In List
-                f.Unlink()
-            Next
-        End Sub
     End Class
 
     <Serializable> Public Class Bookmark
@@ -236,12 +220,6 @@ Namespace Microsoft.Office.Interop.Word
         Public ReadOnly Property [End] As Integer
             Get
                 Return Rng.E
-            End Get
-        End Property
-
-        Public ReadOnly Property Empty As Boolean
-            Get
-                Return Rng.S = Rng.E
             End Get
         End Property
 

@@ -8,12 +8,13 @@ Namespace Microsoft.Office.Interop.Word
     <Serializable> Public Class InlineShape
         Inherits Anchored
         Friend W, H, W0, H0 As Single
-        Friend ReadOnly Bord As Integer() = New Integer(5) {}
+        Friend Bord As Integer() = New Integer(5) {}
         Public Property LockAspectRatio As MsoTriState = MsoTriState.msoTrue
 
         Friend Overrides Function CopyTo(ByVal st As Story, ByVal s As Integer, ByVal e As Integer) As Anchored
             Dim c = DirectCast(MemberwiseClone(), InlineShape)
             c.Rng = New Range(st, s, e)
+            c.Bord = CType(Bord.Clone(), Integer())
             Return c
         End Function
 
@@ -283,12 +284,6 @@ Namespace Microsoft.Office.Interop.Word
         Inherits Anchored
         Friend NoteStory As Story
 
-        Public ReadOnly Property Reference As Range
-            Get
-                Return Rng.Duplicate
-            End Get
-        End Property
-
         Public ReadOnly Property Range As Range
             Get
                 Return New Range(NoteStory, 0, NoteStory.Text.Length)
@@ -448,26 +443,15 @@ Namespace Microsoft.Office.Interop.Word
         End Sub
     End Class
 
-    Public Class Replacement
-        Public Property Text As String = ""
-    End Class
-
     ''' <summary>Word's Find on a range or the selection; with MatchWildcards, Word's pattern language.</summary>
     Public Class Find
         Private ReadOnly rng As Range
         Public Property Text As String = ""
         Public Property MatchWildcards As Boolean
-        Public Property MatchCase As Boolean
-        Public Property Forward As Boolean = True
         Public Property Wrap As WdFindWrap
-        Public Property Format As Boolean
-        Public ReadOnly Property Replacement As New Replacement
 
         Friend Sub New(ByVal r As Range)
             rng = r
-        End Sub
-
-        Public Sub ClearFormatting()
         End Sub
 
         ''' <summary>Word's wildcards as a .NET pattern: ? * @ [!] {n,m} &lt; &gt; ( ) \ and ^p ^t.</summary>
@@ -507,29 +491,18 @@ Namespace Microsoft.Office.Interop.Word
 
         ''' <summary>All matches in the range (a collapsed range: from it to the story's end).</summary>
         Friend Function Matches() As List(Of Match)
-            Dim pat = New Regex(ToPattern(Text, MatchWildcards), If(MatchCase OrElse MatchWildcards, RegexOptions.None, RegexOptions.IgnoreCase))
+            Dim pat = New Regex(ToPattern(Text, MatchWildcards), If(MatchWildcards, RegexOptions.None, RegexOptions.IgnoreCase))
             Dim t = rng.Story.Text
             Dim a = rng.S, b = If(rng.S = rng.E, t.Length, rng.E)
             Return pat.Matches(t.Substring(0, b), a).Cast(Of Match)().Where(Function(m) m.Length > 0).ToList()
         End Function
 
-        ''' <summary>Finds the next match (the range becomes it) or, with Replace, replaces one or all.</summary>
-        Public Function Execute(Optional ByVal FindText As Object = Nothing, Optional ByVal ReplaceWith As Object = Nothing, Optional ByVal Replace As Object = WdReplace.wdReplaceNone) As Boolean
+        ''' <summary>Finds the next match; the range becomes it.</summary>
+        Public Function Execute(Optional ByVal FindText As Object = Nothing) As Boolean
             If FindText IsNot Nothing Then Text = CStr(FindText)
-            If ReplaceWith IsNot Nothing Then Replacement.Text = CStr(ReplaceWith)
             Dim ms = Matches()
-            If ms.Count = 0 Then Return False
-            If CInt(Replace) = WdReplace.wdReplaceNone Then
-                rng.SetRange(ms(0).Index, ms(0).Index + ms(0).Length)
-                Return True
-            End If
-            If CInt(Replace) = WdReplace.wdReplaceOne Then ms = ms.Take(1).ToList()
-            Dim rep = Regex.Replace(Replacement.Text.Replace("$", "$$").Replace("^p", vbCr).Replace("^t", vbTab).Replace("^&", "$0"), "\\(\d)", "$$$1")
-            For Each m In Enumerable.Reverse(ms)
-                Dim r = New Range(rng.Story, m.Index, m.Index + m.Length)
-                r.Text = m.Result(rep)
-            Next
-            Return True
+            If ms.Count > 0 Then rng.SetRange(ms(0).Index, ms(0).Index + ms(0).Length)
+            Return ms.Count > 0
         End Function
     End Class
 End Namespace

@@ -61,18 +61,6 @@ Namespace Microsoft.Office.Interop.Word
                 Return New Borders({Fmt.Borders})
             End Get
         End Property
-
-        Public Function [Next](Optional ByVal Count As Integer = 1) As Paragraph
-            If Range.E >= Range.Story.Text.Length Then Return Nothing
-            Dim r = New Range(Range.Story, Range.E, Range.E).Paragraphs(1)
-            Return If(Count > 1, r.Next(Count - 1), r)
-        End Function
-
-        Public Function Previous(Optional ByVal Count As Integer = 1) As Paragraph
-            If Range.S = 0 Then Return Nothing
-            Dim r = New Range(Range.Story, Range.S - 1, Range.S - 1).Paragraphs(1)
-            Return If(Count > 1, r.Previous(Count - 1), r)
-        End Function
     End Class
 
     Public Class Paragraphs
