@@ -135,19 +135,6 @@ Partial Public Class MainForm
         refs.ForEach(Sub(f) f.Delete())
     End Sub
 
-    ''' <summary>The bookmark a REF field points to; Nothing for other fields.</summary>
-    Private Shared Function RefTarget(ByVal f As Word.Field) As String
-        If f.Type <> Word.WdFieldType.wdFieldRef Then Return Nothing
-        Return f.Code.Text.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Skip(1).FirstOrDefault()
-    End Function
-
-    ''' <summary>The bookmarks in r, hidden ones too.</summary>
-    Private Function AllBookmarks(ByVal r As Word.Range) As List(Of Word.Bookmark)
-        Dim bs = Doc.Bookmarks, h = bs.ShowHidden
-        bs.ShowHidden = True
-        AllBookmarks = r.Bookmarks.ToList()
-        bs.ShowHidden = h
-    End Function
 #End Region
 
 #Region "Recorded place"

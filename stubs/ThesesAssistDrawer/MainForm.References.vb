@@ -55,10 +55,7 @@ Partial Public Class MainForm
 
     ''' <summary>The hidden bookmarks in r whose names start with prefix.</summary>
     Private Function Hidden(ByVal prefix As String, ByVal r As Word.Range) As List(Of Word.Bookmark)
-        Dim bs = Doc.Bookmarks, old = bs.ShowHidden
-        bs.ShowHidden = True
-        Hidden = r.Bookmarks.Where(Function(b) b.Name.StartsWith(prefix)).ToList()
-        bs.ShowHidden = old
+        Return AllBookmarks(r).Where(Function(b) b.Name.StartsWith(prefix)).ToList()
     End Function
 
     Private Function NewBookmark(ByVal prefix As String, ByVal r As Word.Range) As Word.Bookmark
@@ -67,8 +64,8 @@ Partial Public Class MainForm
 
     ''' <summary>The entry that a field cites, or Nothing.</summary>
     Private Function Cited(ByVal f As Word.Field) As Word.Paragraph
-        Dim n = f.Code.Text.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).ElementAtOrDefault(1)
-        If f.Type <> Word.WdFieldType.wdFieldRef OrElse Not Doc.Bookmarks.Exists(n) Then Return Nothing
+        Dim n = RefTarget(f)
+        If n Is Nothing OrElse Not Doc.Bookmarks.Exists(n) Then Return Nothing
         Dim p = Doc.Bookmarks(n).Range.Paragraphs(1)
         Return If(IsStyle(p, "Reference"), p, Nothing)
     End Function

@@ -182,6 +182,20 @@ Partial Public Class MainForm
         Return p
     End Function
 
+    ''' <summary>The bookmark a REF field points to; Nothing for other fields.</summary>
+    Friend Shared Function RefTarget(ByVal f As Word.Field) As String
+        If f.Type <> Word.WdFieldType.wdFieldRef Then Return Nothing
+        Return f.Code.Text.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Skip(1).FirstOrDefault()
+    End Function
+
+    ''' <summary>The bookmarks in r, hidden ones too.</summary>
+    Friend Function AllBookmarks(ByVal r As Word.Range) As List(Of Word.Bookmark)
+        Dim bs = Doc.Bookmarks, h = bs.ShowHidden
+        bs.ShowHidden = True
+        AllBookmarks = r.Bookmarks.ToList()
+        bs.ShowHidden = h
+    End Function
+
     ''' <summary>Every selection change, for the parts that follow it.</summary>
     Private Sub app_WindowSelectionChange(ByVal s As Word.Selection) Handles app.WindowSelectionChange
         RecInsOnSelectionChange(s)
