@@ -134,15 +134,6 @@ Namespace Microsoft.Office.Interop.Word
             If lines.Count = 0 Then Return "No table of contents entries found."
             Return String.Join(vbCr, lines)
         End Function
-
-        Public Sub [Select]()
-            Rng.Select()
-        End Sub
-
-        Public Sub Delete()
-            Rng.Story.Items.Remove(Me)
-            Rng.Delete()
-        End Sub
     End Class
 
     Public Class Fields
@@ -223,11 +214,8 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        Public Sub [Select]()
-            Rng.Select()
-        End Sub
-
-        Public Sub Delete()
+        ''' <summary>Deletes the bookmark, not its text.</summary>
+        Public Overrides Sub Delete()
             Rng.Story.Items.Remove(Me)
         End Sub
     End Class

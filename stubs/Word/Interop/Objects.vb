@@ -69,14 +69,6 @@ Namespace Microsoft.Office.Interop.Word
                 Return New Borders({Bord})
             End Get
         End Property
-
-        Public Sub [Select]()
-            Rng.Select()
-        End Sub
-
-        Public Sub Delete()
-            Rng.Delete()
-        End Sub
     End Class
 
     Public Class InlineShapes
@@ -162,14 +154,6 @@ Namespace Microsoft.Office.Interop.Word
                 Return New Borders({Bord})
             End Get
         End Property
-
-        Public Sub [Select]()
-            Rng.Select()
-        End Sub
-
-        Public Sub Delete()
-            Rng.Delete()
-        End Sub
     End Class
 
     Public Class Tables
@@ -296,10 +280,6 @@ Namespace Microsoft.Office.Interop.Word
                 Return Rng.Story.Items.Where(Function(o) o.GetType() Is Me.GetType()).OrderBy(Function(o) o.Rng.S).ToList().IndexOf(Me) + 1
             End Get
         End Property
-
-        Public Sub Delete()
-            Rng.Delete()
-        End Sub
     End Class
 
     <Serializable> Public Class Footnote

@@ -45,6 +45,15 @@ Namespace Microsoft.Office.Interop.Word
         Friend Overridable Sub Retrack()
             Rng.Story.Track(Rng)
         End Sub
+
+        Public Sub [Select]()
+            Rng.Select()
+        End Sub
+
+        ''' <summary>Deletes the object with its text.</summary>
+        Public Overridable Sub Delete()
+            Rng.Delete()
+        End Sub
     End Class
 
     <Serializable> Public Class Story
