@@ -138,11 +138,9 @@ Namespace Microsoft.Office.Interop.Word
 
     Public Class Fields
         Inherits WordCollection(Of Field)
-        Private ReadOnly story As Story
 
-        Friend Sub New(ByVal story As Story, ByVal items As IEnumerable(Of Field))
+        Friend Sub New(ByVal items As IEnumerable(Of Field))
             MyBase.New(items)
-            Me.story = story
         End Sub
 
         ''' <summary>A field at the range, in place of its text: Text is the code (after the type's keyword).</summary>

@@ -347,7 +347,7 @@ Namespace Microsoft.Office.Interop.Word
 
         Public ReadOnly Property Fields As Fields
             Get
-                Return New Fields(Story, Story.ItemsIn(Of Field)(S, E))
+                Return New Fields(Story.ItemsIn(Of Field)(S, E))
             End Get
         End Property
 
