@@ -28,6 +28,8 @@ Public Class HeaderFooterTests
         w.Click("rbAppendixHead1")
         Assert.Equal(" App A", Header(w).Text)
         Assert.Equal(2, Header(w).Fields.Count)
+        w.Click("rbHeadingSwitch")
+        Assert.Equal("1 Intro", Header(w).Text)
     End Sub
 
     <Fact> Public Sub SwitchesAreEnabledByTheOtherKindAndSwitchTheHeader()

@@ -154,13 +154,15 @@ Partial Public Class MainForm
     Private Sub Render(ByVal g As Word.Bookmark, Optional ByVal toggle As Boolean = False)
         Dim fs = Citations(g.Range), ns As New List(Of Integer)
         Dim merge = fs(0).Locked Xor toggle
-        For Each f In fs
+        ' Updated from the last, and the first field never emptied: an empty field stays before text put in at its place.
+        For Each f In Enumerable.Reverse(fs)
             f.Locked = False : f.Update()
             ns.Add(CInt(f.Result.Text.Trim("["c, "]"c)))
         Next
         If merge Then
             For Each f In fs
-                f.Result.Text = "" : f.Locked = True
+                If f IsNot fs(0) Then f.Result.Text = ""
+                f.Locked = True
             Next
             fs(0).Result.Text = "[" & Span(ns) & "]"
         End If

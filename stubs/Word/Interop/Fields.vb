@@ -9,7 +9,7 @@ Namespace Microsoft.Office.Interop.Word
         Public Property Locked As Boolean
 
         Friend Sub New(ByVal result As Range, ByVal code As String)
-            Rng = result
+            Rng = result : Rng.Sticky = True
             CodeStory = New Story(result.Document, WdStoryType.wdMainTextStory, code)
         End Sub
 

@@ -171,7 +171,7 @@ Namespace Microsoft.Office.Interop.Word
         Friend Story As Story
         Friend S As Integer
         Friend E As Integer
-        ''' <summary>A collapsed anchor that stays before text inserted at it (a section's start).</summary>
+        ''' <summary>While collapsed, stays before text inserted at it (a section's start, an empty field's result).</summary>
         Friend Sticky As Boolean
 
         Friend Sub New(ByVal story As Story, ByVal s As Integer, ByVal e As Integer)
@@ -185,7 +185,7 @@ Namespace Microsoft.Office.Interop.Word
             Dim wasEmpty = S = E
             Dim ns = S, ne = E
             If a = b Then
-                If S > a OrElse (S = a AndAlso Not Sticky) Then ns = S + len
+                If S > a OrElse (S = a AndAlso Not (Sticky AndAlso wasEmpty)) Then ns = S + len
                 If E > a Then ne = E + len
             Else
                 If S >= b Then
