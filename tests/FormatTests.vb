@@ -1,6 +1,6 @@
 ' JOBS.md section I: caption and layout formatting, styles, wildcard search, note separators, check boxes.
 Public Class FormatTests
-    ''' <summary>Intro / picture / "Figure 1" / "Table 1" / a 1x1 table / End, all Normal, indented, double spaced.</summary>
+    ''' <summary>Intro with an equation number / picture / "Figure 1" / "Table 1" / a 1x1 table / End, all Normal, indented, double spaced.</summary>
     Private Shared Function Laid() As WordHost.Session
         Dim w = Started("Intro" & vbCr & "P" & vbCr & "Figure " & vbCr & "Table " & vbCr & "End" & vbCr)
         Dim d = w.Doc, png = Path.GetTempFileName()
@@ -12,6 +12,7 @@ Public Class FormatTests
         d.Fields.Add(d.Range(15, 15), , "SEQ Figure \* ARABIC")
         d.InlineShapes.AddPicture(png, , , d.Range(6, 7))
         d.Fields.Update()
+        d.Range(0, 0).Select() : w.Click("rbEquCap")
         d.Content.ParagraphFormat.FirstLineIndent = 20
         d.Content.ParagraphFormat.LineSpacingRule = WdLineSpacing.wdLineSpaceDouble
         Return w
