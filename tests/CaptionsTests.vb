@@ -101,6 +101,7 @@ Public Class CaptionsTests
         SelectText(w, "Figure")
         w.Click("sbRecInsRef")
         SelectText(w, "x")
+        SelectText(w, "x", True)
         Assert.Equal("A" & vbCr & "Figure 1" & vbCr & "Figure 1x" & vbCr, w.Doc.Content.Text)
         w.Click("sbRecInsRef")
         SelectText(w, "A")

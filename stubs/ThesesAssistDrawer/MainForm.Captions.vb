@@ -54,8 +54,9 @@ Partial Public Class MainForm
         autoRef = False
     End Sub
 
+    ''' <summary>A selection that covers text is left alone, unless it is in a caption (recording deletes nothing).</summary>
     Private Sub RecInsOnSelectionChange(ByVal s As Word.Selection)
-        If autoRef AndAlso Not busy Then Held(AddressOf RecIns)
+        If autoRef AndAlso Not busy AndAlso (s.Start = s.End OrElse CapField(s.Paragraphs(1)) IsNot Nothing) Then Held(AddressOf RecIns)
     End Sub
 
     Private Sub RecIns()
