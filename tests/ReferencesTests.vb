@@ -80,7 +80,7 @@ Public Class ReferencesTests
         Assert.Equal("Merge", menu(5).Label)
         w.Click("rbConsecToggleMerge")
         Assert.StartsWith("See [1-4].", w.Doc.Content.Text)
-        Assert.Equal("Split", menu(5).Label)
+        Assert.Equal("Split", menu(9).Label)
         Dim four = w.Doc.Content.Text.LastIndexOf("[4]")
         w.Doc.Range(four + 1, four + 2).Text = "5"
         w.Click("rbConsecUpdate")

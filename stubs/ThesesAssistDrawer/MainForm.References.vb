@@ -184,7 +184,7 @@ Partial Public Class MainForm
     End Function
 
     Private Function GroupAtSel() As Word.Bookmark
-        Return Hidden("_Consec", Sel.Range).FirstOrDefault(Function(b) Sel.Range.InRange(b.Range))
+        Return Hidden("_Consec", Doc.Content).FirstOrDefault(Function(b) Sel.Range.InRange(b.Range))
     End Function
 
     Public Sub AddinPreCheck4mnuConsec()
