@@ -72,14 +72,15 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' The clipboard's rows (lines of tab-separated values) into the table from the selected cell on,
-    ''' rows added at its end as needed; values past the last column are left out.
+    ''' The clipboard's rows (lines of tab-separated values, an empty line an empty row) into the table from
+    ''' the selected cell on, rows added at its end as needed; values past the last column are left out.
     ''' </summary>
     Public Sub AddinPasteData()
         Dim cs = Sel.Range.Cells
         If cs.Count = 0 Then Msg("Please put the cursor in a table cell first.") : Return
-        Dim lines = Clipboard.GetText().Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
-        If lines.Length = 0 Then Msg("The clipboard holds no text to paste.") : Return
+        Dim txt = Clipboard.GetText().Replace(vbCrLf, vbLf).Replace(vbCr, vbLf)
+        If txt = "" Then Msg("The clipboard holds no text to paste.") : Return
+        Dim lines = If(txt.EndsWith(vbLf), txt.Remove(txt.Length - 1), txt).Split(vbLf(0))
         Dim t = Sel.Range.Tables(1), r = cs(1).RowIndex, c = cs(1).ColumnIndex
         Do While t.Rows.Count < r + lines.Length - 1
             t.Rows.Add()
