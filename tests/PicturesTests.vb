@@ -105,7 +105,7 @@ Public Class PicturesTests
     End Sub
 
     <Fact> Public Sub ShareFigCapPutsPicturesInABorderlessTableWithOneCaption()
-        Dim w = WithPics("Intro" & vbCr & Pic & Pic & vbCr & "End" & vbCr, 40, 40, 80, 40)
+        Dim w = WithPics("Intro" & vbCr & Pic & " " & Pic & vbCr & "End" & vbCr, 40, 40, 80, 40)
         w.Doc.Paragraphs(2).Range.Select()
         w.Click("rbShareFigCap")
         Assert.Equal("Intro" & vbCr & Pic & vbCr & Pic & vbCr & "Figure 1" & vbCr & "End" & vbCr, w.Doc.Content.Text)

@@ -115,7 +115,7 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' The selected pictures moved side by side into a borderless, centred table before the first
-    ''' one's paragraph (paragraphs they leave empty go); captions: one under the table, or one under
+    ''' one's paragraph (paragraphs they leave empty or blank go); captions: one under the table, or one under
     ''' each picture in a second row.
     ''' </summary>
     Private Sub MultiFig(ByVal separate As Boolean)
@@ -128,7 +128,7 @@ Partial Public Class MainForm
             t.Cell(1, i).Range.FormattedText = ps(i - 1).Range
             Dim pr = ps(i - 1).Range.Paragraphs(1).Range
             ps(i - 1).Delete()
-            If pr.Text = vbCr AndAlso pr.End < Doc.Content.End Then pr.Delete()
+            If pr.Text.Trim() = "" AndAlso pr.End < Doc.Content.End Then pr.Delete()
             If separate Then
                 Dim c = t.Cell(2, i).Range
                 c.Text = lbl & " "
