@@ -72,7 +72,7 @@ Public Class PicturesTests
 
     <Fact> Public Sub NothingFittingSaysSoAndChangesNothing()
         Dim w = Started("Text" & vbCr)
-        Clipboard.SetText("x")
+        Clipboard.SetData(DataFormats.Bitmap, "x") ' Mono then says it holds a picture (as after text copied elsewhere) but gives none
         Assert.Equal({"Please select a picture.", "Please select two or more pictures.", "The document has no pictures.", "The clipboard holds no picture."},
                      {"rbAdjustSize", "rbSameWidth", "sbShowFigBorder", "rbPasteAndAdjust"}.Select(Function(c) Modal(Sub() w.Click(c)).Single()))
         Assert.Equal("Text" & vbCr, w.Doc.Content.Text)

@@ -62,7 +62,7 @@ Partial Public Class MainForm
 
     ''' <summary>The clipboard's picture pasted at the selection, then adjusted to the set size.</summary>
     Public Sub AddinPasteAndAdjustFigSize()
-        If Not Clipboard.ContainsImage() Then
+        If Clipboard.GetImage() Is Nothing Then
             Msg("The clipboard holds no picture.")
             Return
         End If

@@ -305,8 +305,9 @@ Namespace Microsoft.Office.Interop.Word
 
         ''' <summary>The clipboard's picture as an inline picture, else its text; the range then holds it.</summary>
         Public Overridable Sub Paste()
-            If Clipboard.ContainsImage() Then
-                Using img = Clipboard.GetImage()
+            Dim img = Clipboard.GetImage()
+            If img IsNot Nothing Then
+                Using img
                     Story.Doc.InlineShapes.AddAt(Me, img.Width * 72.0F / 96, img.Height * 72.0F / 96)
                 End Using
             Else
