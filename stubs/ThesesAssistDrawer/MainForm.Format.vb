@@ -11,7 +11,7 @@ Partial Public Class MainForm
     ''' <summary>A figure or table caption paragraph holds a SEQ field of another label than the equation label.</summary>
     Private Function IsCaption(ByVal p As Word.Paragraph) As Boolean
         Return p.Range.Fields.Any(Function(f) f.Type = Word.WdFieldType.wdFieldSequence AndAlso
-            Not String.Equals(f.Code.Text.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).ElementAtOrDefault(1), settings.EquLabel.Replace(" ", "_"), StringComparison.OrdinalIgnoreCase))
+            Not String.Equals(FieldArg(f), settings.EquLabel.Replace(" ", "_"), StringComparison.OrdinalIgnoreCase))
     End Function
 
     Public Sub AddinUpdateCaptionFormat()

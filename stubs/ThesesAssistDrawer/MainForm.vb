@@ -185,6 +185,11 @@ Partial Public Class MainForm
     ''' <summary>The bookmark a REF field points to; Nothing for other fields.</summary>
     Friend Shared Function RefTarget(ByVal f As Word.Field) As String
         If f.Type <> Word.WdFieldType.wdFieldRef Then Return Nothing
+        Return FieldArg(f)
+    End Function
+
+    ''' <summary>The word after the field's type: a REF's bookmark, a SEQ's label; Nothing when there is none.</summary>
+    Friend Shared Function FieldArg(ByVal f As Word.Field) As String
         Return f.Code.Text.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Skip(1).FirstOrDefault()
     End Function
 
