@@ -37,6 +37,7 @@ Public Class ThisAddIn
     End Sub
 
     Private Sub ThisAddIn_Shutdown() Handles Me.Shutdown
+        If mf Is Nothing Then Exit Sub
         mf.DisposeAddin()
         mf.Dispose()
     End Sub
