@@ -381,14 +381,8 @@ Partial Public Class Ribbon1
         Dim i As Integer
         Dim dir As String
         Try
-            ' Each OpenSubKey returns Nothing when its key is absent, so the next call in the
-            ' chain throws; the Catch turns a missing key at any level into an empty result.
-            aregkey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software") _
-                .OpenSubKey("Microsoft") _
-                .OpenSubKey("Office") _
-                .OpenSubKey("Word") _
-                .OpenSubKey("Addins") _
-                .OpenSubKey("WordAddIn_TAD")
+            ' OpenSubKey returns Nothing when the key, or any key above it, is absent.
+            aregkey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Office\Word\Addins\WordAddIn_TAD")
         Catch ex As Exception
             Return ""
         End Try
@@ -397,6 +391,7 @@ Partial Public Class Ribbon1
             Return ""
         Else
             dir = aregkey.GetValue("Manifest")
+            aregkey.Close()
             If dir.StartsWith("file:///") Then
                 dir = dir.Substring(8)
             End If
