@@ -29,6 +29,7 @@ Partial Public Class Ribbon1
                     .Arguments = "AddinWord"
                 End With
                 TADprocess.Start()  'start TAD.exe silently.
+                TADprocess.Dispose()
             End If
         End If
     End Sub
@@ -357,13 +358,15 @@ Partial Public Class Ribbon1
     Private Sub grpFig_DialogLauncherClick(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles grpFig.DialogLauncherClick
         ' The same FormGrpTab is opened with False here and with True from
         ' rbConvert2ThreeLine_Click.
-        Dim frmGrpFig As New FormGrpFig()
-        frmGrpFig.ShowDialog()
+        Using frmGrpFig As New FormGrpFig()
+            frmGrpFig.ShowDialog()
+        End Using
     End Sub
 
     Private Sub grpTab_DialogLauncherClick(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles grpTab.DialogLauncherClick
-        Dim frmGrpTab As New FormGrpTab(False)
-        frmGrpTab.ShowDialog()
+        Using frmGrpTab As New FormGrpTab(False)
+            frmGrpTab.ShowDialog()
+        End Using
     End Sub
 
     Private Sub sbThreeLineTab_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles sbThreeLineTab.Click
@@ -371,12 +374,13 @@ Partial Public Class Ribbon1
     End Sub
 
     Private Sub rbConvert2ThreeLine_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbConvert2ThreeLine.Click
-        Dim frmGrpTab As New FormGrpTab(True)
-        ' The table is converted only when the dialog returns OK. Cancel or close leaves the table
-        ' unchanged.
-        If System.Windows.Forms.DialogResult.OK = frmGrpTab.ShowDialog() Then
-            mf.AddinConvert2ThreeLineTable()
-        End If
+        Using frmGrpTab As New FormGrpTab(True)
+            ' The table is converted only when the dialog returns OK. Cancel or close leaves the table
+            ' unchanged.
+            If System.Windows.Forms.DialogResult.OK = frmGrpTab.ShowDialog() Then
+                mf.AddinConvert2ThreeLineTable()
+            End If
+        End Using
     End Sub
 
     ''' <summary>

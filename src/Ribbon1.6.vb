@@ -189,8 +189,9 @@ Partial Public Class Ribbon1
     ''' ShowDialog is modal and does not return until the form is closed.
     ''' </summary>
     Private Sub grpPara_DialogLauncherClick(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles grpPara.DialogLauncherClick
-        Dim frm As New FormGrpPara
-        frm.ShowDialog()
+        Using frm As New FormGrpPara
+            frm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub rbStartAddin_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles rbStartAddin.Click
