@@ -28,8 +28,11 @@ Partial Public Class Ribbon1
                     ' The helper receives "AddinWord" as its only argument.
                     .Arguments = "AddinWord"
                 End With
-                TADprocess.Start()  'start TAD.exe silently.
-                TADprocess.Dispose()
+                Try
+                    TADprocess.Start()  'start TAD.exe silently.
+                Finally
+                    TADprocess.Dispose()
+                End Try
             End If
         End If
     End Sub
