@@ -79,13 +79,13 @@ Partial Public Class Ribbon1
             i = sb.Tag
             ' Only Tag values 1, 2 and 3 are handled. Any other value starts switching without
             ' setting a type or moving the selection.
-            If i = 1 Then '跳行
+            If i = AutoRngSwitchType.SwitchRows Then '跳行
                 mf.AddinUpdateAutoRngSwitchingType(AutoRngSwitchType.SwitchRows)
                 mf.AddinSwitchRows()
-            ElseIf i = 2 Then '跳列
+            ElseIf i = AutoRngSwitchType.SwitchColumns Then '跳列
                 mf.AddinUpdateAutoRngSwitchingType(AutoRngSwitchType.SwitchColumns)
                 mf.AddinSwitchColumns()
-            ElseIf i = 3 Then '跳格
+            ElseIf i = AutoRngSwitchType.SwitchCell Then '跳格
                 mf.AddinUpdateAutoRngSwitchingType(AutoRngSwitchType.SwitchCell)
                 mf.AddinSwitchCell()
             End If
@@ -97,17 +97,17 @@ Partial Public Class Ribbon1
     Private Sub UpdateRbTblSwitch3(ByVal rb As Microsoft.Office.Tools.Ribbon.RibbonButton)
         '根据跳转类型改变切换表格网格的按钮
         Dim i = CInt(rb.Tag)
-        If i = 1 Then '跳行
+        If i = AutoRngSwitchType.SwitchRows Then '跳行
             rb.Label = My.Resources.AddinStrings.lblSwitchRowS
             rb.ScreenTip = My.Resources.AddinStrings.txtSwitchRow
             rb.SuperTip = My.Resources.TadStrings.tttSwitchRow
             rb.Image = My.Resources.Resources.z_switch_rows
-        ElseIf i = 2 Then '跳列
+        ElseIf i = AutoRngSwitchType.SwitchColumns Then '跳列
             rb.Label = My.Resources.AddinStrings.lblSwitchColumnS
             rb.ScreenTip = My.Resources.AddinStrings.txtSwitchColumn
             rb.SuperTip = My.Resources.TadStrings.tttSwitchColumn
             rb.Image = My.Resources.Resources.z_switch_columns
-        ElseIf i = 3 Then '跳格
+        ElseIf i = AutoRngSwitchType.SwitchCell Then '跳格
             rb.Label = My.Resources.AddinStrings.lblSwitchCellS
             rb.ScreenTip = My.Resources.AddinStrings.txtSwitchCell
             rb.SuperTip = My.Resources.TadStrings.tttSwitchCell
@@ -118,17 +118,17 @@ Partial Public Class Ribbon1
     Private Sub UpdateRbTblSwitch2(ByVal rb As Microsoft.Office.Tools.Ribbon.RibbonButton)
         '根据跳转类型改变图片
         Dim i = CInt(rb.Tag)
-        If i = 1 Then '跳行
+        If i = AutoRngSwitchType.SwitchRows Then '跳行
             rb.Label = My.Resources.AddinStrings.lblSwitchRowA
             rb.ScreenTip = My.Resources.AddinStrings.txtSwitchRow
             rb.SuperTip = My.Resources.TadStrings.tttSwitchRow
             rb.Image = My.Resources.Resources.z_switch_rows
-        ElseIf i = 2 Then '跳列
+        ElseIf i = AutoRngSwitchType.SwitchColumns Then '跳列
             rb.Label = My.Resources.AddinStrings.lblSwitchColumnA
             rb.ScreenTip = My.Resources.AddinStrings.txtSwitchColumn
             rb.SuperTip = My.Resources.TadStrings.tttSwitchColumn
             rb.Image = My.Resources.Resources.z_switch_columns
-        ElseIf i = 3 Then '跳格
+        ElseIf i = AutoRngSwitchType.SwitchCell Then '跳格
             rb.Label = My.Resources.AddinStrings.lblSwitchCellA
             rb.ScreenTip = My.Resources.AddinStrings.txtSwitchCell
             rb.SuperTip = My.Resources.TadStrings.tttSwitchCell
@@ -143,17 +143,17 @@ Partial Public Class Ribbon1
         ' unchecked one offers "turn on". It is only correct while Checked is current, so call
         ' this again after the state changes.
         Dim switchText As String = IIf(sb.Checked, My.Resources.AddinStrings.txtTurnOff, My.Resources.AddinStrings.txtTurnOn)
-        If i = 1 Then '跳行
+        If i = AutoRngSwitchType.SwitchRows Then '跳行
             sb.Label = My.Resources.AddinStrings.txtSwitchRow
             sb.ScreenTip = switchText & My.Resources.AddinStrings.sttSwitchRow
             sb.SuperTip = My.Resources.TadStrings.tttSwitchRow
             sb.Image = My.Resources.Resources.z_switch_rows
-        ElseIf i = 2 Then '跳列
+        ElseIf i = AutoRngSwitchType.SwitchColumns Then '跳列
             sb.Label = My.Resources.AddinStrings.txtSwitchColumn
             sb.ScreenTip = switchText & My.Resources.AddinStrings.sttSwitchColumn
             sb.SuperTip = My.Resources.TadStrings.tttSwitchColumn
             sb.Image = My.Resources.Resources.z_switch_columns
-        ElseIf i = 3 Then '跳格
+        ElseIf i = AutoRngSwitchType.SwitchCell Then '跳格
             sb.Label = My.Resources.AddinStrings.txtSwitchCell
             sb.ScreenTip = switchText & My.Resources.AddinStrings.sttSwitchCell
             sb.SuperTip = My.Resources.TadStrings.tttSwitchCell
