@@ -20,7 +20,7 @@ Partial Public Class Ribbon1
                 System.Windows.Forms.MessageBox.Show(My.Resources.AddinStrings.msgTadFailed2Start & vbCrLf & My.Resources.AddinStrings.msgTadFailed2StartCause & vbCrLf & TADexe, My.Resources.TadStrings.msgExceptionWord, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
             Else
                 With TADprocess.StartInfo    'make some adjustments to make TAD.exe to start silently.
-                    .FileName = TADdir & "\ThesesAssistDrawer.exe"
+                    .FileName = TADexe
                     ' Without the shell, the exe is started directly from FileName. Only .exe
                     ' files can be launched this way.
                     .UseShellExecute = False
@@ -359,14 +359,14 @@ Partial Public Class Ribbon1
     End Sub
 
     Private Sub grpFig_DialogLauncherClick(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles grpFig.DialogLauncherClick
-        ' The same FormGrpTab is opened with False here and with True from
-        ' rbConvert2ThreeLine_Click.
         Using frmGrpFig As New FormGrpFig()
             frmGrpFig.ShowDialog()
         End Using
     End Sub
 
     Private Sub grpTab_DialogLauncherClick(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles grpTab.DialogLauncherClick
+        ' The same FormGrpTab is opened with False here and with True from
+        ' rbConvert2ThreeLine_Click.
         Using frmGrpTab As New FormGrpTab(False)
             frmGrpTab.ShowDialog()
         End Using
