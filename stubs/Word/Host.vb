@@ -150,7 +150,7 @@ Namespace WordHost
             End If
         End Sub
 
-        ''' <summary>Rebuilds a bar from its controls as they are now (Label, Enabled, Visible, Checked).</summary>
+        ''' <summary>Rebuilds a menu from its controls as they are now (Label, Enabled, Visible, Checked).</summary>
         Private Sub Fill(ByVal m As ToolStripMenuItem, ByVal items As IEnumerable(Of RibbonControl), Optional ByVal group As RibbonGroup = Nothing)
             m.DropDownItems.Clear()
             For Each c In items

@@ -114,10 +114,10 @@ Namespace Microsoft.Office.Tools.Word
         Public Function GetRibbonFactory() As Ribbon.RibbonFactory
             Return ribbonFactory
         End Function
-        Public Function CreateCustomTaskPaneCollection(ByVal a As Object, ByVal b As Object, ByVal primaryCookie As String, ByVal identifier As String, ByVal owner As Object) As CustomTaskPaneCollection
+        Public Function CreateCustomTaskPaneCollection(ByVal serviceProvider As Object, ByVal hostItemProvider As Object, ByVal primaryCookie As String, ByVal identifier As String, ByVal owner As Object) As CustomTaskPaneCollection
             Return New CustomTaskPaneCollection
         End Function
-        Public Function CreateSmartTagCollection(ByVal a As Object, ByVal b As Object, ByVal primaryCookie As String, ByVal identifier As String, ByVal owner As Object) As SmartTagCollection
+        Public Function CreateSmartTagCollection(ByVal serviceProvider As Object, ByVal hostItemProvider As Object, ByVal primaryCookie As String, ByVal identifier As String, ByVal owner As Object) As SmartTagCollection
             Return New SmartTagCollection
         End Function
     End Class

@@ -152,28 +152,28 @@ Namespace Microsoft.Office.Interop.Word
 
     Public Class Border
         Private ReadOnly targets As IList(Of Integer())
-        Private ReadOnly i As Integer
+        Private ReadOnly edge As Integer
 
-        Friend Sub New(ByVal targets As IList(Of Integer()), ByVal i As Integer)
-            Me.targets = targets : Me.i = i
+        Friend Sub New(ByVal targets As IList(Of Integer()), ByVal edge As Integer)
+            Me.targets = targets : Me.edge = edge
         End Sub
 
         Public Property LineWidth As WdLineWidth
             Get
-                Return CType(targets(0)(i), WdLineWidth)
+                Return CType(targets(0)(edge), WdLineWidth)
             End Get
             Set(ByVal value As WdLineWidth)
-                For Each t In targets : t(i) = value : Next
+                For Each t In targets : t(edge) = value : Next
             End Set
         End Property
 
         Public Property LineStyle As WdLineStyle
             Get
-                Return If(targets(0)(i) > 0, WdLineStyle.wdLineStyleSingle, WdLineStyle.wdLineStyleNone)
+                Return If(targets(0)(edge) > 0, WdLineStyle.wdLineStyleSingle, WdLineStyle.wdLineStyleNone)
             End Get
             Set(ByVal value As WdLineStyle)
                 For Each t In targets
-                    t(i) = If(value = WdLineStyle.wdLineStyleNone, 0, If(t(i) > 0, t(i), WdLineWidth.wdLineWidth050pt))
+                    t(edge) = If(value = WdLineStyle.wdLineStyleNone, 0, If(t(edge) > 0, t(edge), WdLineWidth.wdLineWidth050pt))
                 Next
             End Set
         End Property

@@ -384,9 +384,8 @@ Namespace Microsoft.Office.Interop.Word
 
         Public ReadOnly Property Sections As Sections
             Get
-                Dim all = Story.Doc.Sections.List
                 If Story.Owner IsNot Nothing Then Return New Sections({Story.Owner})
-                Return New Sections(all.Where(Function(x) Story.Touches(x.Range, S, E) OrElse (x.Range.S = x.Range.E AndAlso x.Range.S = S)))
+                Return New Sections(Story.Doc.Sections.List.Where(Function(x) Story.Touches(x.Range, S, E) OrElse (x.Range.S = x.Range.E AndAlso x.Range.S = S)))
             End Get
         End Property
 
