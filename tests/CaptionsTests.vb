@@ -1,4 +1,4 @@
-' JOBS.md section B: captions, cross-references, recorded places, field actions.
+' Tests for captions, cross-references, recorded places, field actions.
 Imports System.Drawing
 
 Public Class CaptionsTests

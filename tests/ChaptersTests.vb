@@ -1,4 +1,4 @@
-' JOBS.md section D: template, contents and its locked range, chapters.
+' Tests for template, contents and its locked range, chapters.
 Imports WordHost
 
 Public Class ChaptersTests

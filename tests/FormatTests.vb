@@ -1,4 +1,4 @@
-' JOBS.md section I: caption and layout formatting, styles, wildcard search, note separators, check boxes.
+' Tests for caption and layout formatting, styles, wildcard search, note separators, check boxes.
 Public Class FormatTests
     ''' <summary>Intro with an equation number / picture / "Figure 1" / "Table 1" / a 1x1 table / End, all Normal, indented, double spaced.</summary>
     Private Shared Function Laid() As WordHost.Session

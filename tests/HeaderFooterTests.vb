@@ -1,4 +1,4 @@
-' JOBS.md section H: header and footer fields, page orientation, bookmarks.
+' Tests for header and footer fields, page orientation, bookmarks.
 Imports WordHost
 Public Class HeaderFooterTests
     ''' <summary>"Intro" (Heading 1), "Text", "App A" (Appendix Heading unless noApp), "More"; cursor at "Text".</summary>

@@ -1,4 +1,4 @@
-' JOBS.md section E: paragraph selecting, copying, clearing, space and empty-paragraph removal, top/bottom lines.
+' Tests for paragraph selecting, copying, clearing, space and empty-paragraph removal, top/bottom lines.
 Imports WordHost
 Public Class ParagraphsTests
     ''' <summary>Word with the add-in, the text set (| for vbCr) and a..b selected.</summary>

@@ -1,4 +1,4 @@
-' JOBS.md section F: picture sizing, aspect lock, borders, selecting, multi-picture layouts.
+' Tests for picture sizing, aspect lock, borders, selecting, multi-picture layouts.
 Imports System.Drawing
 Imports Microsoft.Office.Core
 Imports WordHost

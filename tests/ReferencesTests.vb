@@ -1,4 +1,4 @@
-' JOBS.md section C: the reference list, citations, notes, consecutive citations, reference formats and labels.
+' Tests for the reference list, citations, notes, consecutive citations, reference formats and labels.
 Imports WordHost
 Public Class ReferencesTests
     ''' <summary>The cursor at pos, sbEditRefs (a new entry cited there), then body typed into the entry.</summary>

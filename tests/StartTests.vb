@@ -1,4 +1,4 @@
-' JOBS.md section A: start, licence, help.
+' Tests for start, licence, help.
 Imports Microsoft.Win32
 
 Public Class StartTests

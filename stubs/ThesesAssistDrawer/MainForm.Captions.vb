@@ -1,4 +1,4 @@
-' Replacement for the ThesesAssistDrawer library: MainForm's part for captions, cross-references, recorded places and field actions (JOBS.md B).
+' Replacement for the ThesesAssistDrawer library: MainForm's part for captions, cross-references, recorded places and field actions.
 Partial Public Class MainForm
     Private Shared ReadOnly rnd As New Random
     ''' <summary>The recorded cross-reference target (a bookmark's name) and the recorded place.</summary>

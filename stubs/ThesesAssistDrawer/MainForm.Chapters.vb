@@ -1,4 +1,4 @@
-' Replacement for the ThesesAssistDrawer library: MainForm's part for templates, the table of contents and its locked range, chapters (JOBS.md D).
+' Replacement for the ThesesAssistDrawer library: MainForm's part for templates, the table of contents and its locked range, chapters.
 Imports System.IO
 
 Partial Public Class MainForm

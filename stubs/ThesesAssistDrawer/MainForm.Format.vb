@@ -1,4 +1,4 @@
-' Replacement for the ThesesAssistDrawer library: MainForm's part for caption and layout formatting, styles, wildcard search, note separators, check boxes (JOBS.md I).
+' Replacement for the ThesesAssistDrawer library: MainForm's part for caption and layout formatting, styles, wildcard search, note separators, check boxes.
 Partial Public Class MainForm
 
     ''' <summary>Regulating layouts needs pictures or tables in the document.</summary>

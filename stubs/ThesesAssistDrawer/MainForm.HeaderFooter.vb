@@ -1,4 +1,4 @@
-' Replacement for the ThesesAssistDrawer library: MainForm's part for header and footer fields, page orientation and bookmarks (JOBS.md H).
+' Replacement for the ThesesAssistDrawer library: MainForm's part for header and footer fields, page orientation and bookmarks.
 Partial Public Class MainForm
     ''' <summary>The chapter and the appendix heading styles, which the header fields refer to.</summary>
     Private Shared ReadOnly HeadStyles As String() = {"Heading 1", "Appendix Heading"}

@@ -1,4 +1,4 @@
-' Replacement for the ThesesAssistDrawer library: MainForm's part for paragraph selecting, copying, clearing and top/bottom lines (JOBS.md E).
+' Replacement for the ThesesAssistDrawer library: MainForm's part for paragraph selecting, copying, clearing and top/bottom lines.
 Imports System.Text.RegularExpressions
 
 Partial Public Class MainForm

@@ -1,4 +1,4 @@
-' Replacement for the ThesesAssistDrawer library: MainForm's part for picture sizing, aspect lock, borders and multi-picture layouts (JOBS.md F).
+' Replacement for the ThesesAssistDrawer library: MainForm's part for picture sizing, aspect lock, borders and multi-picture layouts.
 Imports Microsoft.Office.Core
 
 Partial Public Class MainForm

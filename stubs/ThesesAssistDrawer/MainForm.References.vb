@@ -1,4 +1,4 @@
-' Replacement for the ThesesAssistDrawer library: MainForm's part for the reference list, citations, notes, consecutive citations and reference formats (JOBS.md C).
+' Replacement for the ThesesAssistDrawer library: MainForm's part for the reference list, citations, notes, consecutive citations and reference formats.
 ' The list: "Reference" paragraphs, each starting "[n] ", under a "Reference Heading" paragraph at the end. A citation is a
 ' REF field to a hidden "_Ref" bookmark on an entry's "[n]"; a group of adjacent citations lies in a hidden "_Consec" bookmark.
 Imports System.Text.RegularExpressions

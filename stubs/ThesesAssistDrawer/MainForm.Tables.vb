@@ -1,4 +1,4 @@
-' Replacement for the ThesesAssistDrawer library: MainForm's part for three-line tables, table switching, pasting data, selecting tables (JOBS.md G).
+' Replacement for the ThesesAssistDrawer library: MainForm's part for three-line tables, table switching, pasting data, selecting tables.
 Partial Public Class MainForm
     ''' <summary>Whether automatic table switching is on, and where it moves (set by the switch buttons).</summary>
     Private autoRngSwitching As Boolean
