@@ -16,7 +16,7 @@ Partial Public Class MainForm
         Return Nothing
     End Function
 
-    Private Sub Lock(ByVal p As Word.InlineShape)
+    Private Sub ApplyAspectLock(ByVal p As Word.InlineShape)
         p.LockAspectRatio = If(LockAspectOn, MsoTriState.msoTrue, MsoTriState.msoFalse)
     End Sub
 
@@ -27,7 +27,7 @@ Partial Public Class MainForm
     Private Sub SizePics(ByVal ps As IEnumerable(Of Word.InlineShape), ByVal w As Single, ByVal h As Single)
         If ps Is Nothing Then Return
         For Each p In ps
-            Lock(p)
+            ApplyAspectLock(p)
             If LockAspectOn AndAlso w > 0 AndAlso h > 0 Then
                 p.Width = p.Width * Math.Min(w / p.Width, h / p.Height)
             Else
@@ -39,7 +39,7 @@ Partial Public Class MainForm
 
     ''' <summary>Locks or unlocks the selected pictures' aspect; the button's image shows the state.</summary>
     Public Sub AddinToggleCtrl4LockAspect()
-        SelectedPictures().ForEach(AddressOf Lock)
+        SelectedPictures().ForEach(AddressOf ApplyAspectLock)
         Dim b As New Drawing.Bitmap(16, 16)
         Using g = Drawing.Graphics.FromImage(b)
             g.DrawRectangle(Drawing.Pens.Black, 2, 2, 11, 11)

@@ -129,11 +129,11 @@ Partial Public Class MainForm
     Public Sub AddinSortRefs()
         Dim es = Entries()
         If es.Count = 0 Then Msg("There is no reference list.") : Return
-        Dim first = Doc.Fields.Select(AddressOf Cited).Where(Function(p) p IsNot Nothing).Select(Function(p) p.Range.Start).Distinct().ToList()
+        Dim citedOrder = Doc.Fields.Select(AddressOf Cited).Where(Function(p) p IsNot Nothing).Select(Function(p) p.Range.Start).Distinct().ToList()
         Dim src = es.Select(Function(p) New With {
             .Body = Regex.Replace(p.Range.Text.TrimEnd(vbCr(0)), "^\[\d+\]\s*", ""),
             .Names = Hidden("_Ref", NumOf(p)).Select(Function(b) b.Name).ToList(),
-            .Rank = If(first.Contains(p.Range.Start), first.IndexOf(p.Range.Start), Integer.MaxValue)}).OrderBy(Function(x) x.Rank).ToList()
+            .Rank = If(citedOrder.Contains(p.Range.Start), citedOrder.IndexOf(p.Range.Start), Integer.MaxValue)}).OrderBy(Function(x) x.Rank).ToList()
         For i = 0 To es.Count - 1
             Dim r = es(i).Range
             Doc.Range(r.Start, r.End - 1).Text = "[" & i + 1 & "] " & src(i).Body
